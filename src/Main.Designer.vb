@@ -280,7 +280,7 @@ Partial Class Main
         '
         'btn_install_ou_control
         '
-        Me.btn_install_ou_control.BackgroundImage = My.Resources.Resources.VideoWareCore_64x64
+        Me.btn_install_ou_control.BackgroundImage = My.Resources.Resources.BriraRioCore_64x64
         Me.btn_install_ou_control.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
         Me.btn_install_ou_control.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btn_install_ou_control.Location = New System.Drawing.Point(18, 92)

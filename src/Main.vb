@@ -1,5 +1,6 @@
 Public Class Main
     Private Sub Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Products_Module.LoadProducts()
 
         If My.Application.CommandLineArgs.Count = 0 Then
 
@@ -504,7 +505,7 @@ Public Class Main
                 AppDownloader_Worker.RunWorkerAsync("0da9d15a-767a-466e-8382-baa59a2474dd")
             Case "497e99cc-3015-480e-98fb-fe388a124723"
                 If MsgBox("Do You want to start and configure Play Server?", MsgBoxStyle.YesNo, "Video Ware Play Server") = MsgBoxResult.Yes Then
-                    If Not SystemOperations.StartVideoWareApplication("MbPlayServer", "") Then
+                    If Not SystemOperations.StartBriraRioApplication("MbPlayServer", "") Then
                         MsgBox("Error starting Play Server", MsgBoxStyle.Critical, "Video Ware Play Server")
 
                     End If
