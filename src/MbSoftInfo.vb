@@ -1,6 +1,6 @@
 Public Class MbSoftInfo
 
-    Private VersionScript As String = "https://apps.example/dalrivia/GetApps.php"
+    Private VersionScript As String = My.Settings.VersionScript
     Public CurrentApp_GUID As String = ""
 
     Public Function GetAppData(AppGUID As String) As Xml.XmlDocument

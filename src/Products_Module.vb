@@ -7,8 +7,8 @@ Module Products_Module
     ''' value, so changing it does not move them.
     ''' </summary>
     Public GlobalSoftFolder As String = "C:\DalriVia"
-    Public uristring As String = "https://vendor.example/dalrivia/updates/"
-    Public uriSoftString As String = "https://vendor.example/dalrivia/softs/"
+    Public uristring As String = My.Settings.uristring
+    Public uriSoftString As String = My.Settings.uriSoftString
     ''' <summary>
     ''' 7za.exe is expected next to the application executable, and UnZipFile gives up without it.
     ''' </summary>

@@ -4,13 +4,43 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs the program's forms inside a test: opens Main as the program does, pumps its messages and
-''' answers the message boxes that it opens, recording their texts.
+''' Runs the program inside a test as stubs/start runs it: on the stand-in vendor server, drive,
+''' Desktop and registry. Opens Main as the program does, pumps its messages and answers the message
+''' boxes that it opens, recording their texts.
 ''' </summary>
 Module Ui
     Public Answer As DialogResult = DialogResult.OK
     Public Messages As New List(Of String)
+    Public ReadOnly Drive As String = Path.Combine(Environment.GetEnvironmentVariable("WINROOT"), "C")
     Private WithEvents Answerer As Windows.Forms.Timer
+
+    Sub New()
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim address = "http://127.0.0.1:" & CType(free.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        free.Stop()
+        Dim catalog = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/catalog")
+        Call New Thread(Sub() Global.VendorServer.VendorServer.Main({address.Split(":"c, "/"c)(4), catalog})) With {.IsBackground = True}.Start()
+        SolraZo.My.MySettings.Default("VersionScript") = address & "GetApps.php"
+        SolraZo.Products_Module.ProductData = New SolraZo.MbSoftInfo
+        SolraZo.Products_Module.uristring = address & "updates/"
+        SolraZo.Products_Module.uriSoftString = address & "softs/"
+    End Sub
+
+    ''' <summary>Empties the drive, the Desktop and the vendors' registry keys.</summary>
+    Public Sub Reset()
+        Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        For Each folder In {Drive, desktop}
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+            Directory.CreateDirectory(folder)
+        Next
+        Registry.CurrentUser.DeleteSubKeyTree("Software\BriraRio", False)
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Medialooks", False)
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Windows\CurrentVersion\Run", False)
+        Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+        SolraZo.Products_Module.MediaLooksInstalled = False
+        SolraZo.Products_Module.CasparCGInstalled = False
+    End Sub
 
     Public Function OpenMain(ParamArray args As String()) As SolraZo.Main
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
@@ -24,6 +54,12 @@ Module Ui
         f.Show()
         Return f
     End Function
+
+    ''' <summary>Clicks a product's button and waits until its install, and what follows it, ends.</summary>
+    Public Sub Install(f As SolraZo.Main, button As Button)
+        button.PerformClick()
+        WaitFor(Function() Not f.AppDownloader_Worker.IsBusy AndAlso Not f.Installing_UI_Animation.Visible)
+    End Sub
 
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
         For Each f As Form In Application.OpenForms
@@ -44,3 +80,10 @@ Module Ui
         Loop
     End Sub
 End Module
+
+''' <summary>Each test starts on an empty drive, Desktop and vendor registry.</summary>
+Public MustInherit Class HostTest
+    Sub New()
+        Reset()
+    End Sub
+End Class

@@ -36,6 +36,33 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://apps.example/dalrivia/GetApps.php")>  _
+        Public ReadOnly Property VersionScript() As String
+            Get
+                Return CType(Me("VersionScript"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://vendor.example/dalrivia/updates/")>  _
+        Public ReadOnly Property uristring() As String
+            Get
+                Return CType(Me("uristring"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://vendor.example/dalrivia/softs/")>  _
+        Public ReadOnly Property uriSoftString() As String
+            Get
+                Return CType(Me("uriSoftString"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
