@@ -4,6 +4,9 @@
  * rewritten: '\' becomes '/', and a path that holds a drive segment "X:" becomes $WINROOT/X/rest,
  * whatever stood before the segment (Mono's current-folder prefix) dropped, so that one Windows path
  * names one file from any current folder. A rewritten mkdir also makes the missing parents.
+ * Mono strips the drive letter from a program that it starts ("C:\x.msi" becomes "/x.msi"), so where
+ * it looks for and runs a program (access, stat, execve), a rooted path that names nothing here names that
+ * path on drive C:, as a rooted path without a drive does on Windows.
  * Windows runs an .msi through the Windows Installer's file association: a file that ends in .msi is
  * reported as runnable, and running it runs msiexec from PATH with /i and the file instead.
  * Build: gcc -shared -fPIC -O2 -o winpath.so winpath.c -ldl
@@ -49,8 +52,16 @@ static const char *winpath(const char *p, char *buf)
 
 static int is_msi(const char *p)
 {
-    size_t n = p ? strlen(p) : 0;
+    size_t n = strlen(p);
     return n > 4 && strcasecmp(p + n - 4, ".msi") == 0;
+}
+
+/* Writes path on drive C: into buf when path is rooted and names nothing here. */
+static int on_drive_c(const char *path, char *buf)
+{
+    const char *root = getenv("WINROOT");
+    return errno == ENOENT && root && *root && path[0] == '/'
+        && snprintf(buf, PATH_MAX, "%s/C%s", root, path) < PATH_MAX;
 }
 
 #define NEXT(name) static __typeof__(name) *next; if (!next) next = dlsym(RTLD_NEXT, #name)
@@ -106,46 +117,34 @@ PATH1(int, chdir, (const char *path), (path))
 PATH1(int, chmod, (const char *path, mode_t mode), (path, mode))
 PATH1(char *, realpath, (const char *path, char *resolved), (path, resolved))
 
-/* The stat family: an .msi is reported as runnable. */
-#define STAT(name, type, params, args)                                   \
-    int name params                                                      \
+/* Like PATH1, for a call whose path may be a program's path without its drive. */
+#define PROGRAM(ret, name, params, args)                                 \
+    ret name params                                                      \
     {                                                                    \
-        char buf[PATH_MAX];                                              \
+        char buf[PATH_MAX], c[PATH_MAX];                                 \
         NEXT(name);                                                      \
         path = winpath(path, buf);                                       \
-        int r = next args;                                               \
-        if (r == 0 && is_msi(path))                                      \
-            st->st_mode |= 0111;                                         \
+        ret r = next args;                                               \
+        if (r && on_drive_c(path, c)) {                                  \
+            path = c;                                                    \
+            r = next args;                                               \
+        }                                                                \
         return r;                                                        \
     }
-STAT(stat, struct stat, (const char *path, struct stat *st), (path, st))
-STAT(stat64, struct stat64, (const char *path, struct stat64 *st), (path, st))
-STAT(lstat, struct stat, (const char *path, struct stat *st), (path, st))
-STAT(lstat64, struct stat64, (const char *path, struct stat64 *st), (path, st))
-STAT(fstatat, struct stat, (int dirfd, const char *path, struct stat *st, int flags), (dirfd, path, st, flags))
-STAT(fstatat64, struct stat64, (int dirfd, const char *path, struct stat64 *st, int flags), (dirfd, path, st, flags))
-STAT(__xstat, struct stat, (int ver, const char *path, struct stat *st), (ver, path, st))
-STAT(__xstat64, struct stat64, (int ver, const char *path, struct stat64 *st), (ver, path, st))
-STAT(__lxstat, struct stat, (int ver, const char *path, struct stat *st), (ver, path, st))
-STAT(__lxstat64, struct stat64, (int ver, const char *path, struct stat64 *st), (ver, path, st))
-STAT(__fxstatat, struct stat, (int ver, int dirfd, const char *path, struct stat *st, int flags), (ver, dirfd, path, st, flags))
-STAT(__fxstatat64, struct stat64, (int ver, int dirfd, const char *path, struct stat64 *st, int flags), (ver, dirfd, path, st, flags))
 
-int access(const char *path, int mode)
-{
-    char buf[PATH_MAX];
-    NEXT(access);
-    path = winpath(path, buf);
-    return next(path, is_msi(path) ? mode & ~X_OK : mode);
-}
-
-int faccessat(int dirfd, const char *path, int mode, int flags)
-{
-    char buf[PATH_MAX];
-    NEXT(faccessat);
-    path = winpath(path, buf);
-    return next(dirfd, path, is_msi(path) ? mode & ~X_OK : mode, flags);
-}
+PATH1(int, faccessat, (int dirfd, const char *path, int mode, int flags), (dirfd, path, mode, flags))
+PROGRAM(int, stat, (const char *path, struct stat *st), (path, st))
+PROGRAM(int, stat64, (const char *path, struct stat64 *st), (path, st))
+PROGRAM(int, lstat, (const char *path, struct stat *st), (path, st))
+PROGRAM(int, lstat64, (const char *path, struct stat64 *st), (path, st))
+PATH1(int, fstatat, (int dirfd, const char *path, struct stat *st, int flags), (dirfd, path, st, flags))
+PATH1(int, fstatat64, (int dirfd, const char *path, struct stat64 *st, int flags), (dirfd, path, st, flags))
+PROGRAM(int, __xstat, (int ver, const char *path, struct stat *st), (ver, path, st))
+PROGRAM(int, __xstat64, (int ver, const char *path, struct stat64 *st), (ver, path, st))
+PROGRAM(int, __lxstat, (int ver, const char *path, struct stat *st), (ver, path, st))
+PROGRAM(int, __lxstat64, (int ver, const char *path, struct stat64 *st), (ver, path, st))
+PATH1(int, __fxstatat, (int ver, int dirfd, const char *path, struct stat *st, int flags), (ver, dirfd, path, st, flags))
+PATH1(int, __fxstatat64, (int ver, int dirfd, const char *path, struct stat64 *st, int flags), (ver, dirfd, path, st, flags))
 
 int rename(const char *from, const char *to)
 {
@@ -175,15 +174,28 @@ int mkdir(const char *path, mode_t mode)
     return next(p, mode);
 }
 
+int access(const char *path, int mode)
+{
+    char buf[PATH_MAX], c[PATH_MAX];
+    NEXT(access);
+    path = winpath(path, buf);
+    if (is_msi(path))
+        mode &= ~X_OK;
+    int r = next(path, mode);
+    return r && on_drive_c(path, c) ? next(c, mode) : r;
+}
+
 int execve(const char *path, char *const argv[], char *const envp[])
 {
-    char buf[PATH_MAX];
+    char buf[PATH_MAX], c[PATH_MAX];
     NEXT(execve);
     path = winpath(path, buf);
     if (is_msi(path)) {
+        if (faccessat(AT_FDCWD, path, F_OK, 0) && on_drive_c(path, c))
+            path = c;
         char *const args[] = { "msiexec", "/i", (char *)path, NULL };
-        execvpe("msiexec", args, envp);
-        return -1;
+        return execvpe("msiexec", args, envp);
     }
-    return next(path, argv, envp);
+    next(path, argv, envp);
+    return on_drive_c(path, c) ? execve(c, argv, envp) : -1;
 }

@@ -12,6 +12,8 @@ Module Ui
     Public Answer As DialogResult = DialogResult.OK
     Public Messages As New List(Of String)
     Public ReadOnly Drive As String = Path.Combine(Environment.GetEnvironmentVariable("WINROOT"), "C")
+    ''' <summary>Where the stand-ins for regsvr32 and the Windows Installer note what they did.</summary>
+    Public ReadOnly WindowsLog As String = Path.Combine(Environment.GetEnvironmentVariable("WINROOT"), "../windows.log")
     Private WithEvents Answerer As Windows.Forms.Timer
 
     Sub New()
@@ -27,8 +29,9 @@ Module Ui
         SolraZo.Products_Module.uriSoftString = address & "softs/"
     End Sub
 
-    ''' <summary>Empties the drive, the Desktop and the vendors' registry keys.</summary>
+    ''' <summary>Empties the drive, the Desktop, the Windows log and the vendors' registry keys.</summary>
     Public Sub Reset()
+        File.Delete(WindowsLog)
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         For Each folder In {Drive, desktop}
             If Directory.Exists(folder) Then Directory.Delete(folder, True)
@@ -70,6 +73,12 @@ Module Ui
             End If
         Next
     End Sub
+
+    ''' <summary>The lines of the Windows log, once it holds at least count of them.</summary>
+    Public Function WindowsLogLines(count As Integer) As String()
+        WaitFor(Function() File.Exists(WindowsLog) AndAlso File.ReadAllLines(WindowsLog).Length >= count)
+        Return File.ReadAllLines(WindowsLog)
+    End Function
 
     Public Sub WaitFor(done As Func(Of Boolean), Optional seconds As Integer = 60)
         Dim limit = Date.Now.AddSeconds(seconds)
