@@ -191,7 +191,9 @@ Public Class Main
         btn_install_ou_control.MouseEnter, _
         btn_install_SharedMediaManager.MouseEnter, _
         btn_install_MediaIngestTool.MouseEnter, _
-        btn_install_news.MouseEnter
+        btn_install_news.MouseEnter, _
+        btn_install_ftpserver.MouseEnter, _
+        btn_install_epg.MouseEnter
 
         Label_Info.Text = sender.Tag
 

@@ -27,10 +27,10 @@ Public Class MainTests
     Public Sub HoverShowsTheButtonTag()
         Dim f = OpenMain()
         Dim enter = GetType(Control).GetMethod("OnMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance)
-        enter.Invoke(f.btn_install_news, {EventArgs.Empty})
-        Assert.Equal("Video Ware News", f.Label_Info.Text)
-        enter.Invoke(f.btn_install_AtemControl, {EventArgs.Empty})
-        Assert.Equal("ATEM Controller", f.Label_Info.Text)
+        For Each button In f.Controls.OfType(Of Button)
+            enter.Invoke(button, {EventArgs.Empty})
+            Assert.Equal(button.Tag, f.Label_Info.Text)
+        Next
         f.Close()
     End Sub
 
