@@ -19,10 +19,11 @@ Module Ui
     Sub New()
         Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         free.Start()
-        Dim address = "http://127.0.0.1:" & CType(free.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port.ToString
         free.Stop()
         Dim catalog = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/catalog")
-        Call New Thread(Sub() Global.VendorServer.VendorServer.Main({address.Split(":"c, "/"c)(4), catalog})) With {.IsBackground = True}.Start()
+        Call New Thread(Sub() Global.VendorServer.VendorServer.Main({port, catalog})) With {.IsBackground = True}.Start()
+        Dim address = "http://127.0.0.1:" & port & "/"
         SolraZo.My.MySettings.Default("VersionScript") = address & "GetApps.php"
         SolraZo.Products_Module.ProductData = New SolraZo.MbSoftInfo
         SolraZo.Products_Module.uristring = address & "updates/"
