@@ -307,7 +307,7 @@ Public Class Main
     Private Sub AppDownloader_Worker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles AppDownloader_Worker.DoWork
 
         Dim ApplicationUniqueID As String = CType(e.Argument, String)
-        System.Threading.Thread.CurrentThread.Name = "Installer"
+        If System.Threading.Thread.CurrentThread.Name Is Nothing Then System.Threading.Thread.CurrentThread.Name = "Installer"
         e.Result = "-"
         AppDownloader_Worker.ReportProgress(1, "Downloading files...")
         System.Threading.Thread.Sleep(1000)
@@ -372,10 +372,10 @@ Public Class Main
 
             AppDownloader_Worker.ReportProgress(112, "Downloading files... " & FilesCount.ToString)
             Try
+                If sourceFile.EndsWith(".msi") Then msiFilePath = CStr(InstallFiles.Item(sourceFile))
                 If Not My.Computer.FileSystem.FileExists(CStr(InstallFiles.Item(sourceFile))) Then
 
                     If sourceFile.EndsWith(".msi") Then
-                        msiFilePath = CStr(InstallFiles.Item(sourceFile))
                         wclient.DownloadFile(uriSoftString & sourceFile, CStr(InstallFiles.Item(sourceFile)))
                     Else
                         wclient.DownloadFile(uristring & sourceFile, CStr(InstallFiles.Item(sourceFile)))
@@ -383,6 +383,9 @@ Public Class Main
 
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message)
+                AppDownloader_Worker.ReportProgress(911, "")
+                Exit Sub
             End Try
 
 
@@ -494,14 +497,21 @@ Public Class Main
     Private Sub AppDownloader_Worker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles AppDownloader_Worker.RunWorkerCompleted
 
         Installing_UI_Animation.Visible = False
+        ' A worker that threw has no result, and one that stopped early left "-".
+        Dim result As String = If(e.Error Is Nothing, e.Result.ToString, "-")
         If Not CurrentInstallAppButton Is Nothing Then
 
-            Label_Install_Info.Text = CurrentInstallAppButton.Tag.ToString & " Install Complete"
-            CurrentInstallAppButton.ForeColor = Color.LimeGreen
-            CurrentInstallAppButton.Enabled = False
+            If result = "-" Then
+                Label_Install_Info.Text = CurrentInstallAppButton.Tag.ToString & " Install Failed"
+                CurrentInstallAppButton.Enabled = True
+            Else
+                Label_Install_Info.Text = CurrentInstallAppButton.Tag.ToString & " Install Complete"
+                CurrentInstallAppButton.ForeColor = Color.LimeGreen
+                CurrentInstallAppButton.Enabled = False
+            End If
             CurrentInstallAppButton = Nothing
         End If
-        Select Case e.Result.ToString
+        Select Case result
 
             Case "9ee95fc0-c9c1-46e3-b8b4-0a79d30c42a7"
                 AppDownloader_Worker.RunWorkerAsync("0da9d15a-767a-466e-8382-baa59a2474dd")

@@ -497,6 +497,6 @@ Module Products_Module
 
         End Try
 
-        Return False
+        Return True
     End Function
 End Module

@@ -67,4 +67,33 @@ Public Class InstallTests
         Assert.Empty(Directory.GetFileSystemEntries(Drive))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub InstallThatFailsIsReportedAndCanBeRetried()
+        Dim f = OpenMain()
+        File.WriteAllText(Catalog & "/apps/56147e3c-0552-44c1-ac00-044a7aa3848e.xml", "<app><!-- tools --><file file=""EpgExporter.exe"">EpgExport</file></app>")
+        Install(f, f.btn_install_epg)
+        Assert.Equal("EPG Export Install Failed", f.Label_Install_Info.Text)
+        Assert.True(f.btn_install_epg.Enabled)
+        Dim updates = SolraZo.Products_Module.uristring
+        Dim apps = SolraZo.My.MySettings.Default.VersionScript
+        Try
+            SolraZo.Products_Module.uristring = updates & "missing/"
+            Install(f, f.btn_install_news)
+            Assert.Single(Messages)
+            Assert.Equal("", SolraZo.SystemOperations.GetMBSetupData("VideoWareNews"))
+            SolraZo.My.MySettings.Default("VersionScript") = apps.Replace("GetApps", "Missing")
+            SolraZo.Products_Module.ProductData = New SolraZo.MbSoftInfo
+            Install(f, f.btn_install_news)
+            Assert.Equal("Video Ware News Install Failed", f.Label_Install_Info.Text)
+            Assert.NotEqual(Color.LimeGreen, f.btn_install_news.ForeColor)
+        Finally
+            SolraZo.Products_Module.uristring = updates
+            SolraZo.My.MySettings.Default("VersionScript") = apps
+            SolraZo.Products_Module.ProductData = New SolraZo.MbSoftInfo
+        End Try
+        Install(f, f.btn_install_news)
+        Assert.Equal("Video Ware News Install Complete", f.Label_Install_Info.Text)
+        f.Close()
+    End Sub
 End Class

@@ -51,6 +51,15 @@ Public Class SdkInstallTests
         Assert.Equal({"msiexec /i " & package}, WindowsLogLines(1))
         Assert.False(File.Exists(package))
         f.Close()
+        File.WriteAllText(package, "")
+        f = OpenMain()
+        Install(f, f.btn_install_ftpserver)
+        Assert.Empty(Messages)
+        Assert.Equal("FTP Server Install Complete", f.Label_Install_Info.Text)
+        Assert.Equal(2, WindowsLogLines(2).Length)
+        f.Close()
+        File.WriteAllText(package, "")
+        Assert.True(Products_Module.RunMSIInstaller("C:\DalriVia\VWFtpServer\VW_FtpServer.msi"))
     End Sub
 
     <Fact>

@@ -14,6 +14,8 @@ Module Ui
     Public ReadOnly Drive As String = Path.Combine(Environment.GetEnvironmentVariable("WINROOT"), "C")
     ''' <summary>Where the stand-ins for regsvr32 and the Windows Installer note what they did.</summary>
     Public ReadOnly WindowsLog As String = Path.Combine(Environment.GetEnvironmentVariable("WINROOT"), "../windows.log")
+    ''' <summary>The vendor server's folder: a copy of stubs/catalog that a test may change.</summary>
+    Public ReadOnly Catalog As String = Path.Combine(Environment.GetEnvironmentVariable("WINROOT"), "../catalog")
     Private WithEvents Answerer As Windows.Forms.Timer
 
     Sub New()
@@ -21,8 +23,8 @@ Module Ui
         free.Start()
         Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port.ToString
         free.Stop()
-        Dim catalog = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/catalog")
-        Call New Thread(Sub() Global.VendorServer.VendorServer.Main({port, catalog})) With {.IsBackground = True}.Start()
+        FileIO.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/catalog"), Catalog, True)
+        Call New Thread(Sub() Global.VendorServer.VendorServer.Main({port, Catalog})) With {.IsBackground = True}.Start()
         Dim address = "http://127.0.0.1:" & port & "/"
         SolraZo.My.MySettings.Default("VersionScript") = address & "GetApps.php"
         SolraZo.Products_Module.ProductData = New SolraZo.MbSoftInfo
