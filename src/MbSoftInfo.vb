@@ -8,18 +8,19 @@ Public Class MbSoftInfo
         ' invalid XML, returns Nothing.
         CurrentApp_GUID = ""
         Try
-            Dim webClient As New System.Net.WebClient
-            Dim result As String
-            Dim AddressBytes As Byte()
-            Dim values = New Specialized.NameValueCollection()
+            Using webClient As New System.Net.WebClient
+                Dim result As String
+                Dim AddressBytes As Byte()
+                Dim values = New Specialized.NameValueCollection()
 
-            AddressBytes = webClient.DownloadData(VersionScript & "?app=" & AppGUID)
-            result = System.Text.Encoding.ASCII.GetString(AddressBytes)
-            Dim doc As New Xml.XmlDocument
-            doc.LoadXml(result)
+                AddressBytes = webClient.DownloadData(VersionScript & "?app=" & AppGUID)
+                result = New IO.StreamReader(New IO.MemoryStream(AddressBytes), System.Text.Encoding.UTF8).ReadToEnd()
+                Dim doc As New Xml.XmlDocument
+                doc.LoadXml(result)
 
-            CurrentApp_GUID = AppGUID
-            Return doc
+                CurrentApp_GUID = AppGUID
+                Return doc
+            End Using
         Catch ex As Exception
 
         End Try

@@ -416,6 +416,9 @@ Module Products_Module
                 reg = rVendor.CreateSubKey(soft)
             End If
             reg.SetValue("execute", url)
+            reg.Close()
+            rVendor.Close()
+            rCompany.Close()
         Catch ex As Exception
         End Try
     End Sub
@@ -437,6 +440,7 @@ Module Products_Module
             ' The path is wrapped in quotes so that a path with spaces starts as one program.
             ' Example: "C:\DalriVia\App\App.exe" -min.
             reg.SetValue(soft, """" + url + """" + args)
+            reg.Close()
         Catch ex As Exception
         End Try
     End Sub

@@ -106,21 +106,23 @@ Public Class SystemOperations
         Try
             ' Reads HKCU\Software\BriraRio\<VwSoft>. A missing key or value at any level returns
             ' an empty string.
-            Dim BriraRioKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\BriraRio")
-            If BriraRioKey Is Nothing Then
-                Return ""
-            End If
-            Dim MeditorKey As RegistryKey = BriraRioKey.OpenSubKey(VwSoft)
-            If MeditorKey Is Nothing Then
-                Return ""
-            End If
-            Dim execute As String = MeditorKey.GetValue(key)
+            Using BriraRioKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\BriraRio")
+                If BriraRioKey Is Nothing Then
+                    Return ""
+                End If
+                Using MeditorKey As RegistryKey = BriraRioKey.OpenSubKey(VwSoft)
+                    If MeditorKey Is Nothing Then
+                        Return ""
+                    End If
+                    Dim execute As String = MeditorKey.GetValue(key)
 
-            If execute Is Nothing Then
-                Return ""
-            End If
+                    If execute Is Nothing Then
+                        Return ""
+                    End If
 
-            Return execute
+                    Return execute
+                End Using
+            End Using
 
         Catch ex As Exception
 
@@ -134,6 +136,7 @@ Public Class SystemOperations
             If DalriViaKey Is Nothing Then
                 Return False
             End If
+            DalriViaKey.Close()
             Return True
         Catch ex As Exception
 
