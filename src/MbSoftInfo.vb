@@ -10,11 +10,11 @@ Public Class MbSoftInfo
         Try
             Using webClient As New System.Net.WebClient
                 Dim result As String
-                Dim AddressBytes As Byte()
+                Dim ResultBytes As Byte()
                 Dim values = New Specialized.NameValueCollection()
 
-                AddressBytes = webClient.DownloadData(VersionScript & "?app=" & AppGUID)
-                result = New IO.StreamReader(New IO.MemoryStream(AddressBytes), System.Text.Encoding.UTF8).ReadToEnd()
+                ResultBytes = webClient.DownloadData(VersionScript & "?app=" & AppGUID)
+                result = New IO.StreamReader(New IO.MemoryStream(ResultBytes), System.Text.Encoding.UTF8).ReadToEnd()
                 Dim doc As New Xml.XmlDocument
                 doc.LoadXml(result)
 

@@ -56,16 +56,16 @@ Module Products_Module
     ''' Extracts an archive into the folder that holds it, then deletes the archive. A missing
     ''' 7za.exe or a missing archive only shows a message box and returns, without throwing.
     ''' </summary>
-    Public Sub UnZipFile(ByVal SourceGZip As String)
+    Public Sub UnZipFile(ByVal SourceZip As String)
         If Not My.Computer.FileSystem.FileExists(UnZip) Then
             MsgBox("7Zip not found.")
             Return
         End If
 
 
-        Dim fi As New FileInfo(SourceGZip)
+        Dim fi As New FileInfo(SourceZip)
         If Not fi.Exists Then
-            MsgBox("Can't found " + SourceGZip)
+            MsgBox("Can't found " + SourceZip)
             Return
         End If
 
@@ -78,9 +78,9 @@ Module Products_Module
         ' "x" keeps the folder structure stored in the archive. "-aoa" overwrites existing files
         ' without asking, so the process cannot hang on a prompt nobody sees. The path is quoted
         ' so that spaces in it survive.
-        myprocess.StartInfo.Arguments = "x """ + SourceGZip + """ -aoa"
+        myprocess.StartInfo.Arguments = "x """ + SourceZip + """ -aoa"
         If Not myprocess.Start() Then
-            MsgBox("Can't extract " + SourceGZip)
+            MsgBox("Can't extract " + SourceZip)
         End If
         ' The archive can only be deleted once 7za has released it, so the wait must come before
         ' the delete.
@@ -88,7 +88,7 @@ Module Products_Module
 
         ' A failed delete is ignored on purpose, and the extracted files are kept either way.
         Try
-            My.Computer.FileSystem.DeleteFile(SourceGZip)
+            My.Computer.FileSystem.DeleteFile(SourceZip)
         Catch ex As Exception
 
         End Try
@@ -404,12 +404,12 @@ Module Products_Module
             Dim reg As RegistryKey
             ' The key is opened writable because CreateSubKey and SetValue below need write
             ' access.
-            Dim rCompany As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software", True)
-            Dim rVendor As RegistryKey = rCompany.OpenSubKey("BriraRio", True)
+            Dim rSoftware As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software", True)
+            Dim rVendor As RegistryKey = rSoftware.OpenSubKey("BriraRio", True)
             ' The vendor key is created on first use, so this works on a machine that has never
             ' had it.
             If rVendor Is Nothing Then
-                rVendor = rCompany.CreateSubKey("BriraRio")
+                rVendor = rSoftware.CreateSubKey("BriraRio")
             End If
             reg = rVendor.OpenSubKey(soft, True)
             If reg Is Nothing Then
@@ -418,7 +418,7 @@ Module Products_Module
             reg.SetValue("execute", url)
             reg.Close()
             rVendor.Close()
-            rCompany.Close()
+            rSoftware.Close()
         Catch ex As Exception
         End Try
     End Sub
@@ -454,8 +454,8 @@ Module Products_Module
         Try
             ' WScript.Shell is reached through late binding, which compiles only while Option
             ' Strict is off for this file.
-            Dim SheBang = CreateObject("WScript.Shell")
-            Dim lnk = SheBang.CreateShortcut(ShortCutPath & "\" & ShortCutName & ".lnk")
+            Dim WshShell = CreateObject("WScript.Shell")
+            Dim lnk = WshShell.CreateShortcut(ShortCutPath & "\" & ShortCutName & ".lnk")
             lnk.TargetPath = TargetFile
             lnk.Description = ShortCutName
             ' The working directory is set to the target's own folder, so the program finds files

@@ -110,11 +110,11 @@ Public Class SystemOperations
                 If BriraRioKey Is Nothing Then
                     Return ""
                 End If
-                Using MeditorKey As RegistryKey = BriraRioKey.OpenSubKey(VwSoft)
-                    If MeditorKey Is Nothing Then
+                Using SoftKey As RegistryKey = BriraRioKey.OpenSubKey(VwSoft)
+                    If SoftKey Is Nothing Then
                         Return ""
                     End If
-                    Dim execute As String = MeditorKey.GetValue(key)
+                    Dim execute As String = SoftKey.GetValue(key)
 
                     If execute Is Nothing Then
                         Return ""
@@ -132,11 +132,11 @@ Public Class SystemOperations
 
     Public Shared Function IsMedialooksInstalled() As Boolean
         Try
-            Dim DalriViaKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Medialooks\MFormats")
-            If DalriViaKey Is Nothing Then
+            Dim MedialooksKey As RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Medialooks\MFormats")
+            If MedialooksKey Is Nothing Then
                 Return False
             End If
-            DalriViaKey.Close()
+            MedialooksKey.Close()
             Return True
         Catch ex As Exception
 
