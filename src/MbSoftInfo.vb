@@ -11,7 +11,6 @@ Public Class MbSoftInfo
             Using webClient As New System.Net.WebClient
                 Dim result As String
                 Dim ResultBytes As Byte()
-                Dim values = New Specialized.NameValueCollection()
 
                 ResultBytes = webClient.DownloadData(VersionScript & "?app=" & AppGUID)
                 result = New IO.StreamReader(New IO.MemoryStream(ResultBytes), System.Text.Encoding.UTF8).ReadToEnd()

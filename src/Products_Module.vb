@@ -117,12 +117,12 @@ Module Products_Module
         Dim dllMedialooksDir As String = "c:\DalriVia\MformatsSDK\x86\"
 
         Dim dllPath As String = dllMedialooksDir + "MLProxy.dll"
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MLProxy.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MLProxy.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Runtime.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MedialooksRuntimex86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MedialooksRuntimex86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
@@ -130,7 +130,7 @@ Module Products_Module
         ' The AJA device module is optional. It is registered and written to the batch file only
         ' when the file is present.
         If IsFileExists(dllPath) Then
-            myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.AJA.x86.dll to Windows Register
+            System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.AJA.x86.dll to Windows Register
             DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         End If
         '-----------------------------------------
@@ -141,99 +141,99 @@ Module Products_Module
         If Not My.Computer.FileSystem.FileExists(dllPath) Then
             dllPath = dllMedialooksDir + "Medialooks.Plugin.HTML.x86.dll"
         End If
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.HTML.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.HTML.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Inc_x86
         dllPath = dllMedialooksDir + "Medialooks.Device.NDI.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.NDI.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.NDI.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
 
         dllPath = dllMedialooksDir + "Medialooks.Codecs.Core.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.Core.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.Core.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
 
         dllPath = dllMedialooksDir + "Medialooks.Codecs.FFM.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.FFM.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.FFM.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
 
         dllPath = dllMedialooksDir + "Medialooks.Codecs.GPU.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.GPU.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.GPU.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.DS.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.DS.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.DS.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.HTML.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.HTML.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.HTML.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.SCR.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.SCR.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.SCR.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.Windows.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.Windows.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.Windows.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Streaming_Pack_Licensed_x86    
         dllPath = dllMedialooksDir + "Medialooks.MFormats.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFormats.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFormats.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.MFReader.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFReader.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFReader.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.MFWriter.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFWriter.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFWriter.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Plugins_Pack_x86
         dllPath = dllMedialooksDir + "Medialooks.Plugin.CC.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CC.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CC.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.CG.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CG.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CG.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.CK.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CK.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CK.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.Colors.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Colors.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Colors.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.Delay.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Delay.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Delay.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.DTMF.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.DTMF.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.DTMF.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.WebRTC.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.WebRTC.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.WebRTC.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Streaming_Pack_Licensed_x86   
         dllPath = dllMedialooksDir + "Medialooks.Codecs.SRT.x86.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.SRT.x86.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.SRT.x86.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
@@ -256,19 +256,19 @@ Module Products_Module
         Dim dllMedialooksDir As String = "c:\DalriVia\MformatsSDK\x64\"
 
         Dim dllPath As String = dllMedialooksDir + "MLProxy.dll"
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MLProxy.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MLProxy.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32/s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Runtime.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MedialooksRuntimex64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register MedialooksRuntimex64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32/s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.AJA.x64.dll"
         ' The AJA device module is optional here too, and is skipped when absent.
         If IsFileExists(dllPath) Then
-            myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.AJA.x64.dll to Windows Register
+            System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.AJA.x64.dll to Windows Register
             DllregisterString = DllregisterString + "regsvr32/s " + dllPath + vbNewLine
         End If
         '-----------------------------------------
@@ -278,99 +278,99 @@ Module Products_Module
         If Not My.Computer.FileSystem.FileExists(dllPath) Then
             dllPath = dllMedialooksDir + "Medialooks.Plugin.HTML.x64.dll"
         End If
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.HTML.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.HTML.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Inc_x64
         dllPath = dllMedialooksDir + "Medialooks.Device.NDI.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.NDI.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.NDI.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
 
         dllPath = dllMedialooksDir + "Medialooks.Codecs.Core.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.Core.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.Core.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
 
         dllPath = dllMedialooksDir + "Medialooks.Codecs.FFM.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.FFM.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.FFM.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
 
         dllPath = dllMedialooksDir + "Medialooks.Codecs.GPU.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.GPU.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.GPU.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.DS.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.DS.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.DS.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.HTML.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.HTML.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.HTML.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.SCR.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.SCR.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.SCR.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Device.Windows.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.Windows.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Device.Windows.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Streaming_Pack_Licensed_x64
         dllPath = dllMedialooksDir + "Medialooks.MFormats.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFormats.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFormats.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.MFReader.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFReader.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFReader.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.MFWriter.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFWriter.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.MFWriter.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Plugins_Pack_x64
         dllPath = dllMedialooksDir + "Medialooks.Plugin.CC.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CC.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CC.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32/s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.CG.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CG.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CG.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.CK.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CK.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.CK.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.Colors.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Colors.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Colors.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.Delay.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Delay.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.Delay.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.Plugin.DTMF.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.DTMF.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Plugin.DTMF.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
         dllPath = dllMedialooksDir + "Medialooks.WebRTC.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.WebRTC.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.WebRTC.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
         '//Medialooks_Streaming_Pack_Licensed_x64
         dllPath = dllMedialooksDir + "Medialooks.Codecs.SRT.x64.dll"
-        myProcess = System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.SRT.x64.dll to Windows Register
+        System.Diagnostics.Process.Start("regsvr32", "/s " + dllPath) '//Register Medialooks.Codecs.SRT.x64.dll to Windows Register
         DllregisterString = DllregisterString + "regsvr32 /s " + dllPath + vbNewLine
         '-----------------------------------------
 
@@ -435,7 +435,6 @@ Module Products_Module
             If args <> "" Then args = " " + args.Trim
             Dim reg As RegistryKey
             reg = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-            Dim rVendor As RegistryKey = reg.OpenSubKey("BriraRio", True)
             If reg Is Nothing Then Return
             ' The path is wrapped in quotes so that a path with spaces starts as one program.
             ' Example: "C:\DalriVia\App\App.exe" -min.
